@@ -1,0 +1,6 @@
+Namespace Cylaza.Mediware.CAS.Domain
+
+    Public Class DiagnosisBLL
+    End Class
+
+End Namespace

@@ -1,0 +1,6 @@
+Namespace Cylaza.Mediware.CAS.Domain
+
+    Public Class VisitBLL
+    End Class
+
+End Namespace
