@@ -12,9 +12,13 @@ DB=erassessment
 PAGE="http://127.0.0.1:$PORT/EMR/ERAssessment.aspx?VisitNo=V0001&PT_No=P0001&DoCode=D001&Page=ERAssessment"
 
 stop() {
-    [ -f "$RUN/nginx.pid" ] && kill "$(cat "$RUN/nginx.pid")" 2>/dev/null || true
-    [ -f "$RUN/fastcgi.pid" ] && kill "$(cat "$RUN/fastcgi.pid")" 2>/dev/null || true
-    rm -f "$RUN"/*.pid
+    for pidfile in "$RUN"/*.pid; do
+        [ -f "$pidfile" ] || continue
+        pid=$(cat "$pidfile")
+        kill "$pid" 2>/dev/null || true
+        while kill -0 "$pid" 2>/dev/null; do sleep 0.2; done
+        rm -f "$pidfile"
+    done
 }
 
 database() {
@@ -55,7 +59,7 @@ CONF
     echo $! > "$RUN/fastcgi.pid"
     nginx -c "$RUN/nginx.conf" -p "$RUN"
     for _ in $(seq 60); do
-        curl -s -o /dev/null "http://127.0.0.1:$PORT/Login.aspx" && break
+        curl -sf -o /dev/null "http://127.0.0.1:$PORT/Login.aspx" && break
         sleep 1
     done
     echo "The site is up. Sign in with any user code, then the seeded visit's page opens:"

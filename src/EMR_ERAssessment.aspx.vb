@@ -474,7 +474,7 @@ Partial Class EMR_ERAssessment
                             Dr.Item("ItemCode") = CType(.Items(i).FindControl("hidItemCode"), HtmlInputHidden).Value
                             Dr.Item("GenericCode") = CType(.Items(i).FindControl("hidGenericCode"), HtmlInputHidden).Value
                             Dr.Item("RouteCode") = CType(.Items(i).FindControl("hidRouteCode"), HtmlInputHidden).Value
-                            MItemslno = Dr.Item("Slno")
+                            MItemslno = Math.Max(MItemslno, Val(CType(.Items(i).FindControl("hidItemSlno"), HtmlInputHidden).Value))
                             Dr.Item("ItemSlno") = CType(.Items(i).FindControl("hidItemSlno"), HtmlInputHidden).Value
                             Dr.Item("GivenBy") = CType(.Items(i).FindControl("hidGivenby"), HtmlInputHidden).Value
                             Dr.Item("Billed") = CType(.Items(i).FindControl("hidBilled"), HtmlInputHidden).Value

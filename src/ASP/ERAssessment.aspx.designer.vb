@@ -724,7 +724,7 @@ Namespace ASP
         Public Sub __DataBinding__control29(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim target As ImageButton = CType(sender, ImageButton)
             Dim container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.CommandArgument = System.Convert.ToString(container.DataItem("Slno"), System.Globalization.CultureInfo.CurrentCulture)
+            target.CommandArgument = System.Convert.ToString(container.DataItem("ItemSlno"), System.Globalization.CultureInfo.CurrentCulture)
             target.Visible = CBool(IIf(IsDBNull(container.DataItem("GIVENBY")) And container.DataItem("Billed") = 0, True, False))
         End Sub
 
@@ -746,7 +746,7 @@ Namespace ASP
         Public Sub __DataBinding__control30(ByVal sender As Object, ByVal e As System.EventArgs)
             Dim target As ImageButton = CType(sender, ImageButton)
             Dim container As RepeaterItem = CType(target.BindingContainer, RepeaterItem)
-            target.CommandArgument = System.Convert.ToString(container.DataItem("Slno"), System.Globalization.CultureInfo.CurrentCulture)
+            target.CommandArgument = System.Convert.ToString(container.DataItem("ItemSlno"), System.Globalization.CultureInfo.CurrentCulture)
             target.Visible = CBool(IIf(IsDBNull(container.DataItem("GIVENBY")) And container.DataItem("Billed") = 0, True, False))
         End Sub
 

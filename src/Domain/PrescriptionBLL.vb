@@ -40,6 +40,23 @@ Namespace Cylaza.Mediware.CAS.Domain
             Return GetScalar("SELECT COUNT(*) FROM PATIENT_ALLERGY WHERE PT_NO = @p0 AND GENERIC_CODE = @p1", PatientNo, GenericCode) = 0
         End Function
 
+        ''' <summary>The generics whose name holds the term; unless All, only those that the doctor has ordered as ER medication.</summary>
+        Public Function GetGenerics(ByVal Term As String, ByVal DocCode As String, ByVal All As Boolean) As DataTable
+            Return GetDataTable("SELECT G.GENERIC_CODE AS CODE, G.GENERIC_NAME AS NAME FROM GENERIC G WHERE G.GENERIC_NAME ILIKE '%' || @p0 || '%' " &
+                                "AND (@p2 OR EXISTS (SELECT 1 FROM ER_MEDICATION M WHERE M.GENERIC_CODE = G.GENERIC_CODE AND M.ORDER_BY = @p1)) ORDER BY G.GENERIC_NAME", Term, DocCode, All)
+        End Function
+
+        ''' <summary>The medicines of the generic whose name holds the term; unless All, only those that the doctor has ordered as ER medication.</summary>
+        Public Function GetMedicines(ByVal Term As String, ByVal GenericCode As String, ByVal DocCode As String, ByVal All As Boolean) As DataTable
+            Return GetDataTable("SELECT I.ITEM_CODE AS CODE, I.ITEM_NAME AS NAME FROM MEDICINE I WHERE I.GENERIC_CODE = @p1 AND I.ITEM_NAME ILIKE '%' || @p0 || '%' " &
+                                "AND (@p3 OR EXISTS (SELECT 1 FROM ER_MEDICATION M WHERE M.ITEM_CODE = I.ITEM_CODE AND M.ORDER_BY = @p2)) ORDER BY I.ITEM_NAME", Term, GenericCode, DocCode, All)
+        End Function
+
+        ''' <summary>The routes whose name holds the term.</summary>
+        Public Function GetRoutes(ByVal Term As String) As DataTable
+            Return GetDataTable("SELECT ROUTE_CODE AS CODE, ROUTE_NAME AS NAME FROM ROUTE WHERE ROUTE_NAME ILIKE '%' || @p0 || '%' ORDER BY ROUTE_NAME", Term)
+        End Function
+
     End Class
 
 End Namespace
