@@ -21,6 +21,7 @@ Partial Class EMR_ERAssessment
             LoadPhysicalExam()
             LoadOtherDetails()
             LoadMedication()
+            DisableControls()
             hdnChanged.Value = "N"
         Else
             hdnChanged.Value = "1"

@@ -12,14 +12,17 @@ Public MustInherit Class SiteTest
     Protected ReadOnly Cookies As New CookieContainer
 
     Protected Sub New()
-        Using Connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("ERAssessment").ConnectionString)
-            Connection.Open()
-            Using Command As New NpgsqlCommand(File.ReadAllText(Path.Combine(SiteFolder, "App_Data", "ERAssessment.sql")), Connection)
-                Command.ExecuteNonQuery()
-            End Using
-        End Using
+        Query(File.ReadAllText(Path.Combine(SiteFolder, "App_Data", "ERAssessment.sql")))
         Read("/Login.aspx?ReturnUrl=%2f", "UserCode=U01")
     End Sub
+
+    Protected Shared Function Query(ByVal Sql As String) As DataTable
+        Dim Table As New DataTable
+        Using Connection As New NpgsqlConnection(ConfigurationManager.ConnectionStrings("ERAssessment").ConnectionString), Adapter As New NpgsqlDataAdapter(Sql, Connection)
+            Adapter.Fill(Table)
+        End Using
+        Return Table
+    End Function
 
     Public Shared Function PageUrl(ByVal VisitNo As String, Optional ByVal DoCode As String = "D001") As String
         Return "/EMR/ERAssessment.aspx?VisitNo=" & VisitNo & "&PT_No=P0001&DoCode=" & DoCode & "&Page=ERAssessment"

@@ -1298,7 +1298,7 @@ Namespace ASP
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("Page")))
             Me.WriteUTF8ResourceString(__w, 25524, 1799, True)
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("PT_NO")))
-            __w.Write("' + '&OpnKey=' + $(""#hdnOpnKey"").val() + ""&DoCode="" + '")
+            __w.Write("' + '&OpnKey=' + $(""#hidOpnKey"").val() + ""&DoCode="" + '")
             __w.Write(System.Web.HttpUtility.JavaScriptStringEncode(Request("DoCode")))
             Me.WriteUTF8ResourceString(__w, 27323, 5860, True)
             parameterContainer.Controls(0).RenderControl(__w)
