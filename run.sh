@@ -46,6 +46,8 @@ http {
     server {
         listen 127.0.0.1:$PORT;
         root $ROOT/src;
+        # as in ASP.NET, the site's data and binaries are not served
+        location ~* ^/(App_Data|bin|obj)/ { return 404; }
         location / {
             include /etc/nginx/fastcgi_params;
             fastcgi_param PATH_INFO "";

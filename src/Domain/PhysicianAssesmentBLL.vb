@@ -9,7 +9,7 @@ Namespace Cylaza.Mediware.CAS.Domain
 
         ''' <summary>The assessment's items (EDC_DESC, normal, ERC_REMARKS) where the condition holds.</summary>
         Public Function GetPhysicianAssessment(ByVal Condition As String) As DataTable
-            Return GetDataTable("SELECT PD.EDN_SLNO, PD.EDN_TYPE, PD.EDC_DESC, PD.ERC_NORMAL AS NORMAL, PD.ERC_REMARKS FROM ER_ASSESSMENT PM JOIN ER_ASSESSMENT_DETL PD ON PD.OPN_KEY = PM.OPN_KEY WHERE " & Condition & " ORDER BY PD.EDN_SLNO")
+            Return GetDataTable("SELECT PD.EDC_DESC, PD.ERC_NORMAL AS NORMAL, PD.ERC_REMARKS FROM ER_ASSESSMENT PM JOIN ER_ASSESSMENT_DETL PD ON PD.OPN_KEY = PM.OPN_KEY WHERE " & Condition & " ORDER BY PD.EDN_SLNO")
         End Function
 
         ''' <summary>The assessment's master row where the condition holds.</summary>
