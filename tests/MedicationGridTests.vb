@@ -11,28 +11,10 @@ Public Class MedicationGridTests
         Return Entries.Cast(Of Match).Select(Function(Entry) Entry.Groups(1).Value & " " & Entry.Groups(2).Value).ToArray()
     End Function
 
-    ''' <summary>Fills the footer as the look-ups and the user do, and presses OK.</summary>
-    Private Function Add(ByVal Page As Form, ByVal Generic As String, ByVal Medicine As String, ByVal Dosage As String, ByVal Route As String, ByVal Remarks As String) As Form
-        For Each Box In {"txtGeneric|txtFootGenericCode|" & Generic, "txtMedicine|txtFootItemCode|" & Medicine, "txtRoute|txtFootRouteCode|" & Route}
-            Dim Parts = Box.Split("|"c)
-            Page.Fields(Page.Footer(Parts(1))) = Parts(2).Split(" "c)(0)
-            Page.Fields(Page.Footer(Parts(0))) = Parts(2).Substring(Parts(2).IndexOf(" "c) + 1)
-        Next
-        Page.Fields(Page.Footer("txtDosage")) = Dosage
-        Page.Fields(Page.Footer("txtRemarks")) = Remarks
-        Page.Press(Page.Footer("txtGeneric").Replace("txtGeneric", "imgAdd"))
-        Return Submit(Page)
-    End Function
-
     Private Function AddThree() As Form
         Dim Page = Add(Open("V0001"), "G001 Paracetamol", "M001 Paracetamol 500 mg tablet", "1", "PO Oral", "Stat")
         Page = Add(Page, "G004 Ondansetron", "M005 Ondansetron 4 mg injection", "4", "IV Intravenous", "Stat")
         Return Add(Page, "G005 Pantoprazole", "M006 Pantoprazole 40 mg injection", "40", "IV Intravenous", "Once")
-    End Function
-
-    Private Function Click(ByVal Page As Form, ByVal Button As String, ByVal Row As Integer) As Form
-        Page.Press(Page.Buttons(Button)(Row))
-        Return Submit(Page)
     End Function
 
     <Fact>
@@ -70,8 +52,7 @@ Public Class MedicationGridTests
         Assert.Equal("M005", Page.Fields(Page.Footer("txtFootItemCode")))
         Assert.Equal("4", Page.Fields(Page.Footer("txtDosage")))
         Page.Fields(Page.Footer("txtDosage")) = "8"
-        Page.Press(Page.Footer("txtGeneric").Replace("txtGeneric", "imgAdd"))
-        Page = Submit(Page)
+        Page = Ok(Page)
         Assert.Equal({"1", "8", "40"}, Page.Column("hidDosage"))
         Assert.Equal({"1", "2", "3"}, Page.Column("hidItemSlno"))
     End Sub

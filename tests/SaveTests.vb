@@ -73,31 +73,15 @@ Public Class SaveTests
 
     <Fact>
     Public Sub SaveStoresChangesAndDeletesTheMedication()
-        Dim Page = Filled("10.45")
-        For Each Row In {"G001|Paracetamol|M001|Paracetamol 500 mg tablet|1", "G004|Ondansetron|M005|Ondansetron 4 mg injection|4"}
-            Dim Values = Row.Split("|"c)
-            Page.Fields(Page.Footer("txtFootGenericCode")) = Values(0)
-            Page.Fields(Page.Footer("txtGeneric")) = Values(1)
-            Page.Fields(Page.Footer("txtFootItemCode")) = Values(2)
-            Page.Fields(Page.Footer("txtMedicine")) = Values(3)
-            Page.Fields(Page.Footer("txtDosage")) = Values(4)
-            Page.Fields(Page.Footer("txtFootRouteCode")) = "IV"
-            Page.Fields(Page.Footer("txtRoute")) = "Intravenous"
-            Page.Fields(Page.Footer("txtRemarks")) = "Stat"
-            Page.Press(Page.Footer("txtGeneric").Replace("txtGeneric", "imgAdd"))
-            Page = Submit(Page)
-        Next
+        Dim Page = Add(Filled("10.45"), "G001 Paracetamol", "M001 Paracetamol 500 mg tablet", "1", "IV Intravenous", "Stat")
+        Page = Add(Page, "G004 Ondansetron", "M005 Ondansetron 4 mg injection", "4", "IV Intravenous", "Stat")
         Save(Page)
         Page = Open("V0001")
         Assert.Equal({"1", "1"}, Page.Column("hidSaved"))
 
-        Page.Press(Page.Buttons("imgDelete")(0))
-        Page = Submit(Page)
-        Page.Press(Page.Buttons("imgEdit")(0))
-        Page = Submit(Page)
+        Page = Click(Click(Page, "imgDelete", 0), "imgEdit", 0)
         Page.Fields(Page.Footer("txtDosage")) = "8"
-        Page.Press(Page.Footer("txtGeneric").Replace("txtGeneric", "imgAdd"))
-        Save(Submit(Page))
+        Save(Ok(Page))
 
         Dim Stored = Query("SELECT ITEM_CODE, DOSAGE, ITEM_SLNO, US_CODE, ORDER_BY, GIVEN_DATE = CURRENT_DATE AS TODAY FROM ER_MEDICATION WHERE OPN_KEY = 1")
         Assert.Equal(1, Stored.Rows.Count)

@@ -66,6 +66,30 @@ Public MustInherit Class SiteTest
         If AsyncTarget IsNot Nothing Then Body.Append("__ASYNCPOST=true&ScriptManager1=updPanel1%7c" & WebUtility.UrlEncode(AsyncTarget))
         Return New Form(Form.Url, Read(Form.Url, Body.ToString(), AsyncTarget IsNot Nothing))
     End Function
+
+    ''' <summary>Fills the grid's footer as the look-ups ("CODE Name") and the user do, and presses OK.</summary>
+    Public Function Add(ByVal Page As Form, ByVal Generic As String, ByVal Medicine As String, ByVal Dosage As String, ByVal Route As String, ByVal Remarks As String) As Form
+        For Each Box In {"txtGeneric|txtFootGenericCode|" & Generic, "txtMedicine|txtFootItemCode|" & Medicine, "txtRoute|txtFootRouteCode|" & Route}
+            Dim Parts = Box.Split("|"c)
+            Page.Fields(Page.Footer(Parts(1))) = Parts(2).Split(" "c)(0)
+            Page.Fields(Page.Footer(Parts(0))) = Parts(2).Substring(Parts(2).IndexOf(" "c) + 1)
+        Next
+        Page.Fields(Page.Footer("txtDosage")) = Dosage
+        Page.Fields(Page.Footer("txtRemarks")) = Remarks
+        Return Ok(Page)
+    End Function
+
+    ''' <summary>Presses OK in the grid's footer.</summary>
+    Public Function Ok(ByVal Page As Form) As Form
+        Page.Press(Page.Footer("txtGeneric").Replace("txtGeneric", "imgAdd"))
+        Return Submit(Page)
+    End Function
+
+    ''' <summary>Clicks an image button of a row of the grid.</summary>
+    Public Function Click(ByVal Page As Form, ByVal Button As String, ByVal Row As Integer) As Form
+        Page.Press(Page.Buttons(Button)(Row))
+        Return Submit(Page)
+    End Function
 End Class
 
 ''' <summary>The fields of a page's form, as a browser would post them.</summary>
