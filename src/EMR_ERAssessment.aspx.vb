@@ -150,7 +150,7 @@ Partial Class EMR_ERAssessment
 
     Protected Sub btSave_Click(sender As Object, e As EventArgs) Handles btSave.Click
         SaveDetails()
-        clearControls()
+        If hdnChanged.Value = "N" Then clearControls()
     End Sub
     Sub SaveDetails()
         Dim CommFn = New GenFunction
@@ -284,10 +284,14 @@ Partial Class EMR_ERAssessment
             Next
 
 
-            issaved = (Prescbll.SaveERMedication(ERMedlist, Pdto.OpnKey, Date.Today))
+            issaved = issaved AndAlso (Prescbll.SaveERMedication(ERMedlist, Pdto.OpnKey, Date.Today))
 
-            CommFn.RunScript(Me, "ShowSuccess();NextPage();", True)
-            hdnChanged.Value = "N"
+            If issaved Then
+                CommFn.RunScript(Me, "ShowSuccess();NextPage();", True)
+                hdnChanged.Value = "N"
+            Else
+                RunScript("ShowError('Error','Failed to save Data');")
+            End If
             Return issaved
         Catch ex As Exception
             CommFn.AddToLogFile("Method : " & Reflection.MethodBase.GetCurrentMethod().Name & " , Exception: " & ex.Message & " Exception Path : " & System.Web.HttpContext.Current.Request.RawUrl, ex, "", "")

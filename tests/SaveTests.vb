@@ -35,6 +35,10 @@ Public Class SaveTests
     Public Sub SaveWithoutExamTimeWarnsAndStoresNothing()
         Assert.Contains("ShowError('Warning','Please add Exam Time');", Save(Filled("")))
         Assert.Equal(0, Master().Rows.Count)
+        ' A full postback renders the fields again: the unsaved input stays
+        Dim Page = Filled("")
+        Page.Fields("btSave") = "Save & Continue [Alt+S]"
+        Assert.Equal("ST elevation", Submit(Page).Fields("txtEcgInter"))
     End Sub
 
     <Fact>
