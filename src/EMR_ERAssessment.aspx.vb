@@ -32,7 +32,6 @@ Partial Class EMR_ERAssessment
     Sub LoadCADDetails()
         Dim emritem As New EMRItemBLL
         Dim dtEmrData As New DataTable
-        Dim strChk As String = ""
         Dim PAssesBll As New PhysicianAssesmentBLL
         Dim opconsdto As New OpConsultDto
         Dim opconsbll As New OpConsultBLL
@@ -128,7 +127,6 @@ Partial Class EMR_ERAssessment
 
     Sub LoadPhysicalExam()
         Dim dtEmrData As New DataTable
-        Dim SearchEDNType As Boolean = False
         Dim PAssesBll As New PhysicianAssesmentBLL
         Dim opconsdto As New OpConsultDto
         Dim opconsbll As New OpConsultBLL
@@ -182,7 +180,6 @@ Partial Class EMR_ERAssessment
         Dim CommFn = New GenFunction
         Dim issaved As Boolean = False
         Dim Prescbll As New PrescriptionBLL
-        Dim Message As String = ""
         Dim ERMedlist As New List(Of ERMedicationDto)
         Try
             Pdto = Pbll.GetOpConsultation(Request("VisitNo"), Request("pt_no"), Request("DoCode"), "N")
@@ -328,7 +325,6 @@ Partial Class EMR_ERAssessment
 
 
         Dim EDCDESC As String
-        Dim emrBll As New EMRItemBLL
         Dim PAssesBll As New PhysicianAssesmentBLL
         Dim opconsdto As New OpConsultDto
         Dim opconsbll As New OpConsultBLL
@@ -360,13 +356,6 @@ Partial Class EMR_ERAssessment
         Dim bdBll As New OpConsultBLL
         Dim bll As New PrescriptionBLL
         Dim dt As New DataTable
-        Dim diagbll As New DiagnosisBLL
-        Dim visitbll As New VisitBLL
-        Dim visitdto As New VisitDto
-        Dim dtPt As New DataTable
-        Dim docbll As New DoctorBLL
-        Dim docdto As New DoctorDto
-        Dim message As String = ""
         Dim commFn As New GenFunction
         Try
             bddto = bdBll.GetOpConsultation(Request("VisitNo"), Request("pt_no"), Request("DoCode"), "N")
@@ -401,7 +390,6 @@ Partial Class EMR_ERAssessment
             Dim i As Integer
             Dim j As Integer
             Dim k As Integer
-            Dim commGenericCode As String
             dt.Columns.Add("Slno")
             dt.Columns.Add("EditTime")
             dt.Columns.Add("GenericName")
@@ -552,7 +540,6 @@ Partial Class EMR_ERAssessment
                                 Dim control As System.Web.UI.Control = rptItemSelection.Controls(rptItemSelection.Controls.Count - 1).Controls(0)
                                 If dt.Select("ItemCode='" & CType(control.FindControl("txtFootItemCode"), HtmlInputHidden).Value & "'").Count = 0 Then
                                     CType(control.FindControl("txtGeneric"), HtmlInputText).Value = CType(rptItemSelection.Items(j).FindControl("hidGenericName"), HtmlInputHidden).Value
-                                    commGenericCode = CType(rptItemSelection.Items(j).FindControl("hidGenericCode"), HtmlInputHidden).Value
                                     CType(control.FindControl("txtFootGenericCode"), HtmlInputHidden).Value = CType(rptItemSelection.Items(j).FindControl("hidGenericCode"), HtmlInputHidden).Value
                                     CType(control.FindControl("hidFootGeneric"), HtmlInputHidden).Value = CType(rptItemSelection.Items(j).FindControl("hidGenericName"), HtmlInputHidden).Value
                                     CType(control.FindControl("txtMedicine"), HtmlInputText).Value = CType(rptItemSelection.Items(j).FindControl("hidMedicineName"), HtmlInputHidden).Value

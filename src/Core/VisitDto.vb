@@ -1,6 +1,0 @@
-Namespace Cylaza.Mediware.CAS.Core
-
-    Public Class VisitDto
-    End Class
-
-End Namespace

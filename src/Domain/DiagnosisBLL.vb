@@ -1,6 +1,0 @@
-Namespace Cylaza.Mediware.CAS.Domain
-
-    Public Class DiagnosisBLL
-    End Class
-
-End Namespace

@@ -1,6 +1,0 @@
-Namespace Cylaza.Mediware.CAS.Domain
-
-    Public Class VisitBLL
-    End Class
-
-End Namespace
