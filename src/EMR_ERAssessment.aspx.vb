@@ -50,7 +50,7 @@ Partial Class EMR_ERAssessment
                 For Each dr As DataRow In dtResult.Select()
                     If Not IsDBNull(dr.Item("EDC_DESC")) Then
                         If dr.Item("EDC_DESC") = DRCADDetails.Text Then
-                            DRCADDetails.Selected = CType(IIf(dr.Item("normal"), True, False), Boolean)
+                            DRCADDetails.Selected = CBool(dr.Item("normal"))
                         End If
                     End If
                 Next
@@ -117,7 +117,7 @@ Partial Class EMR_ERAssessment
                 For Each dr As DataRow In dtEmrData.Select()
                     If Not IsDBNull(dr.Item("EDC_DESC")) Then
                         If dr.Item("EDC_DESC") = DRLabDetails.Text Then
-                            DRLabDetails.Selected = CType(IIf(dr.Item("normal"), True, False), Boolean)
+                            DRLabDetails.Selected = CBool(dr.Item("normal"))
                         End If
                     End If
                 Next
@@ -187,12 +187,12 @@ Partial Class EMR_ERAssessment
             objphyicassmasterdto.DocCode = Request("DoCode")
             objphyicassmasterdto.OpnKey = Pdto.OpnKey
             objphyicassmasterdto.PatientNo = Request("PT_No")
-            objphyicassmasterdto.ECG = IIf(chkecgyes.Checked, True, False)
+            objphyicassmasterdto.ECG = chkecgyes.Checked
             objphyicassmasterdto.ECGInterpret = txtEcgInter.Value
             objphyicassmasterdto.ExamTime = Val(txtExamTime.Text)
             objphyicassmasterdto.LabOther = txtLabOthers.InnerText
             objphyicassmasterdto.OtherCADRisk = txtCADOthers.InnerText
-            objphyicassmasterdto.XRAY = IIf(chkXRayYes.Checked, True, False)
+            objphyicassmasterdto.XRAY = chkXRayYes.Checked
             objphyicassmasterdto.XRayInterpret = txtXRayinter.Value
 
 
@@ -201,7 +201,7 @@ Partial Class EMR_ERAssessment
                 PhyassdetdtoCAD = New PhysicianAssesmentDetlDto
                 PhyassdetdtoCAD.EDCDesc = DRCADDetails.Text
                 PhyassdetdtoCAD.EDNSlNo = DRCADDetails.Value
-                PhyassdetdtoCAD.EDCChecked = IIf(DRCADDetails.Selected, True, False)
+                PhyassdetdtoCAD.EDCChecked = DRCADDetails.Selected
                 PhyassdetdtoCAD.EDNType = 80
                 PhyassdetdtoCAD.OpnKey = Pdto.OpnKey
                 PhyassdetdtoCAD.PatientNo = Request("PT_No")
@@ -221,7 +221,7 @@ Partial Class EMR_ERAssessment
                 objPhysicianAssesDetldto = New PhysicianAssesmentDetlDto
                 objPhysicianAssesDetldto.EDCDesc = CType(dr.Items(i).FindControl("hdEDCDESC"), HiddenField).Value
                 chk = CType(dr.Items(i).FindControl("chkNormal"), CheckBox)
-                objPhysicianAssesDetldto.EDCChecked = IIf(chk.Checked, True, False)
+                objPhysicianAssesDetldto.EDCChecked = chk.Checked
                 objPhysicianAssesDetldto.EDNSlNo = CType(dr.Items(i).FindControl("hdSlNo"), HiddenField).Value
                 objPhysicianAssesDetldto.EDNType = EDNType
                 objPhysicianAssesDetldto.OpnKey = Pdto.OpnKey
@@ -236,7 +236,7 @@ Partial Class EMR_ERAssessment
                 PhyassdetdtoLab = New PhysicianAssesmentDetlDto
                 PhyassdetdtoLab.EDCDesc = DRLabDetails.Text
                 PhyassdetdtoLab.EDNSlNo = DRLabDetails.Value
-                PhyassdetdtoLab.EDCChecked = IIf(DRLabDetails.Selected, True, False)
+                PhyassdetdtoLab.EDCChecked = DRLabDetails.Selected
                 PhyassdetdtoLab.EDNType = 82
                 PhyassdetdtoLab.OpnKey = Pdto.OpnKey
                 PhyassdetdtoLab.PatientNo = Request("PT_No")
@@ -263,7 +263,7 @@ Partial Class EMR_ERAssessment
                     objErmeddto.GenericCode = CType(item.FindControl("hidGenericCode"), HtmlInputHidden).Value
                     objErmeddto.Dosage = Val(CType(item.FindControl("hidDosage"), HtmlInputHidden).Value)
                     objErmeddto.Remarks = CType(item.FindControl("hidRemarks"), HtmlInputHidden).Value
-                    objErmeddto.USCode = CType(Pdto, DTO).UserCode
+                    objErmeddto.USCode = Pdto.UserCode
                     objErmeddto.Route = CType(item.FindControl("hidRoute"), HtmlInputHidden).Value
                     objErmeddto.MedicineName = CType(item.FindControl("hidMedicineName"), HtmlInputHidden).Value
 
@@ -340,7 +340,7 @@ Partial Class EMR_ERAssessment
                     chk = CType(e.Item.FindControl("chkNormal"), CheckBox)
                     If Not IsDBNull(dr.Item("EDC_DESC")) Then
                         If EDCDESC = dr.Item("EDC_DESC") Then
-                            chk.Checked = CType(IIf(dr.Item("normal"), True, False), Boolean)
+                            chk.Checked = CBool(dr.Item("normal"))
                             If Not IsDBNull(dr.Item("ERC_REMARKS")) Then
                                 CType(e.Item.FindControl("txtremarks"), HtmlControls.HtmlInputText).Value = dr.Item("ERC_REMARKS")
                             End If
