@@ -209,8 +209,6 @@ Partial Class EMR_ERAssessment
                 objPhyassdetlList.Add(PhyassdetdtoCAD)
             Next
 
-            Dim dr As Repeater = Me.rpdphysicalexam
-
             Dim EDNType As String = "81"
             If Len(Request("EdnType")) > 0 Then
                 EDNType = Request("EdnType")
@@ -219,15 +217,15 @@ Partial Class EMR_ERAssessment
             Dim chk As New CheckBox
             For i = 0 To rpdphysicalexam.Items.Count - 1
                 objPhysicianAssesDetldto = New PhysicianAssesmentDetlDto
-                objPhysicianAssesDetldto.EDCDesc = CType(dr.Items(i).FindControl("hdEDCDESC"), HiddenField).Value
-                chk = CType(dr.Items(i).FindControl("chkNormal"), CheckBox)
+                objPhysicianAssesDetldto.EDCDesc = CType(rpdphysicalexam.Items(i).FindControl("hdEDCDESC"), HiddenField).Value
+                chk = CType(rpdphysicalexam.Items(i).FindControl("chkNormal"), CheckBox)
                 objPhysicianAssesDetldto.EDCChecked = chk.Checked
-                objPhysicianAssesDetldto.EDNSlNo = CType(dr.Items(i).FindControl("hdSlNo"), HiddenField).Value
+                objPhysicianAssesDetldto.EDNSlNo = CType(rpdphysicalexam.Items(i).FindControl("hdSlNo"), HiddenField).Value
                 objPhysicianAssesDetldto.EDNType = EDNType
                 objPhysicianAssesDetldto.OpnKey = Pdto.OpnKey
                 objPhysicianAssesDetldto.PatientNo = Request("PT_No")
                 objPhysicianAssesDetldto.DocCode = Request("DoCode")
-                objPhysicianAssesDetldto.Remarks = CType(dr.Items(i).FindControl("txtremarks"), HtmlControls.HtmlInputText).Value
+                objPhysicianAssesDetldto.Remarks = CType(rpdphysicalexam.Items(i).FindControl("txtremarks"), HtmlControls.HtmlInputText).Value
                 objPhyassdetlList.Add(objPhysicianAssesDetldto)
             Next
 
