@@ -1,5 +1,4 @@
 Imports System.Data
-Imports Cylaza.Mediware.CAS.Core.EMRItemDto
 Imports Cylaza.Mediware.CAS.Core
 Imports Cylaza.Mediware.CAS.Domain
 Imports System.Linq
